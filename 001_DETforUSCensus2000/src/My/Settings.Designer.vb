@@ -103,6 +103,15 @@ Namespace My
                 Me("CTPPSetteiFolder") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www2.census.gov/census_2000/datasets/")>  _
+        Public ReadOnly Property SF_DownloadURL() As String
+            Get
+                Return CType(Me("SF_DownloadURL"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
