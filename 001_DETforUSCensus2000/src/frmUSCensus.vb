@@ -705,7 +705,7 @@ Public Class frmUSCensus
         ReDim GeoHeader(1000)
 
         ' The geo file name is the state abbreviation, "geo" and the suffix, e.g. "cageo.uf1".
-        Input_File_Name = FolderBoxInput.FolderPath & "\" & Mid(cboStates.Text, 1, 2) & "geo.uf" & sfx
+        Input_File_Name = FolderBoxInput.FolderPath & "\" & LCase(Mid(cboStates.Text, 1, 2)) & "geo.uf" & sfx
         MyStreamReader = New System.IO.StreamReader(Input_File_Name, System.Text.Encoding.GetEncoding("Shift-JIS"))
         InfoGeoHeader = New System.IO.FileInfo(Input_File_Name)
         '+++++++++++++++++++++++++++++++++++++++++++++
