@@ -22,14 +22,16 @@ Friend Module Ui
 End Module
 
 ''' <summary>
-''' Answers, in order, the message boxes and file dialogs that the code under test opens, from a
-''' timer that runs inside their modal loops. A DialogResult presses that button of a message box
-''' (OK when none is left); a String is the file name given to a file dialog.
+''' Answers, in order, the modal windows that the code under test opens, from a timer that runs
+''' inside their modal loops. A DialogResult presses that button of a message box (OK when no
+''' reply is left); an Action(Of Form) is run on any other modal window, after the tick, so that
+''' the windows it opens in turn are answered too.
 ''' </summary>
 Friend Class Answers
     Implements IDisposable
     Public ReadOnly Messages As New List(Of String)
     Private ReadOnly Replies As Queue(Of Object)
+    Private ReadOnly Answered As New HashSet(Of Form)
     Private WithEvents Clock As New Timer With {.Interval = 50}
 
     Public Sub New(ParamArray Replies() As Object)
@@ -39,9 +41,14 @@ Friend Class Answers
 
     Private Sub Clock_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Clock.Tick
         For Each Dialog As Form In Application.OpenForms.Cast(Of Form).ToArray
-            If Dialog.GetType.Name = "MessageBoxForm" Then
-                Messages.Add(CStr(Dialog.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Dialog)))
-                Dialog.DialogResult = If(Replies.Count > 0, CType(Replies.Dequeue, DialogResult), DialogResult.OK)
+            If Dialog.Modal AndAlso Answered.Add(Dialog) Then
+                Dim Reply As Object = If(Replies.Count > 0, Replies.Dequeue, DialogResult.OK)
+                If Dialog.GetType.Name = "MessageBoxForm" Then
+                    Messages.Add(CStr(Dialog.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Dialog)))
+                    Dialog.DialogResult = CType(Reply, DialogResult)
+                Else
+                    Dialog.BeginInvoke(CType(Reply, Action(Of Form)), Dialog)
+                End If
             End If
         Next
     End Sub
