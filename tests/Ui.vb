@@ -14,6 +14,14 @@ Friend Module Ui
         Return Main
     End Function
 
+    ''' <summary>Types a file name into a file dialog and presses its OK button.</summary>
+    Public Function ChooseFile(ByVal FileName As String) As Action(Of Form)
+        Return Sub(Dialog)
+                   Dialog.Controls.OfType(Of ComboBox).First(Function(Box) Box.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
+                   CType(Dialog.AcceptButton, Button).PerformClick()
+               End Sub
+    End Function
+
     Public Function NewFolder() As String
         Dim Folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Directory.CreateDirectory(Folder)
