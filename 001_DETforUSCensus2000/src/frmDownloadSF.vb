@@ -49,6 +49,7 @@ Public Class frmDownloadSF
     Private Sub btnDownload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDownload.Click
         Dim abb As String
         Dim URL As String
+        Dim Zip_Name As String
         Dim Zip_File As String
         Dim Names(1) As String
         Dim i As Integer
@@ -71,9 +72,10 @@ Public Class frmDownloadSF
         Try
             For i = 0 To Names.Length - 1
                 ' Each file comes in its own archive, e.g. "ca00003_uf1.zip" holds "ca00003.uf1".
-                Zip_File = FolderBoxSave.FolderPath & "\" & Names(i) & "_uf" & sfx & ".zip"
+                Zip_Name = Names(i) & "_uf" & sfx & ".zip"
+                Zip_File = FolderBoxSave.FolderPath & "\" & Zip_Name
                 Using WC As New System.Net.WebClient
-                    WC.DownloadFile(URL & Names(i) & "_uf" & sfx & ".zip", Zip_File)
+                    WC.DownloadFile(URL & Zip_Name, Zip_File)
                 End Using
                 Using Zip As System.IO.Compression.ZipArchive = System.IO.Compression.ZipFile.OpenRead(Zip_File)
                     For Each Entry As System.IO.Compression.ZipArchiveEntry In Zip.Entries

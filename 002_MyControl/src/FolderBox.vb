@@ -1,5 +1,3 @@
-Imports System.IO
-
 Public Class FolderBox
 
     'フォルダ名を設定する《プロパティ》

@@ -37,10 +37,9 @@ Public Class ProgressLabel
     '表示する文字列と最大値を設定し、値を0にして表示する
     Public Sub SetInitialData(ByVal Caption As String, ByVal Maximum As Integer)
         Me.Caption = Caption
-        Me.Value = 0
         Me.Maximun = Maximum
         Me.Visible = True
-        Me.Refresh()
+        Me.Value = 0
     End Sub
 
 End Class
