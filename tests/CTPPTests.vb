@@ -57,19 +57,19 @@ Public Class CTPPTests
     <Fact>
     Public Sub ErrorPathsSayWhatIsMissing()
         Ui.Start()
-        DET_for_USCensus2000.My.MySettings.Default.CTPPFolder = ""
-        Dim Ctpp As New frmCTPP
-        Ctpp.Show()
+        Dim Ctpp As frmCTPP = Open({}, {})
+        Dim Output As String = Ctpp.FileSaveBox.Folder
         Using Answer As New Answers()
+            Ctpp.FileOpenBox.Controls.OfType(Of TextBox).Single.Text = ""
             Ctpp.btnOK.PerformClick()
             Ctpp.FileOpenBox.FileName = Sample
-            Ctpp.FileSaveBox.FileName = Ui.NewFolder() & Path.DirectorySeparatorChar
+            Ctpp.FileSaveBox.Controls.OfType(Of TextBox).Single.Text = ""
             Ctpp.btnOK.PerformClick()
             GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Ctpp.txtResidenceRestriction, {New KeyEventArgs(Keys.Enter)})
             Ctpp.btnSaveWSettei.PerformClick()
             Assert.Equal({"元のファイルが指定してありません。", "出力ファイルが指定してありません。", "文字が設定してありません。", "設定がありません。"}, Answer.Messages)
         End Using
         Assert.Empty(Ctpp.lstResidenceRestriction.Items)
-        Assert.Empty(Directory.GetFiles(Ctpp.FileSaveBox.Folder))
+        Assert.Empty(Directory.GetFiles(Output))
     End Sub
 End Class

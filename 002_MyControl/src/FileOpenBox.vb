@@ -129,7 +129,7 @@ Public Class FileOpenBox
 
         'txtFilePathのフォルダだけを取得して
         'OpenFileDialogのInitialDirectoryプロパティへセット
-        FolderName = Path.GetDirectoryName(txtFilePath.Text)
+        If txtFilePath.Text <> "" Then FolderName = Path.GetDirectoryName(txtFilePath.Text)
 
         ' With no folder part (a bare name or empty text), the whole text becomes the starting
         ' folder.

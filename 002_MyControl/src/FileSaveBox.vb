@@ -115,7 +115,7 @@ Public Class FileSaveBox
 
         'txtFilePathのフォルダだけを取得して
         'SaveFileDialogのInitialDirectoryプロパティへセット
-        FolderName = Path.GetDirectoryName(txtFilePath.Text)
+        If txtFilePath.Text <> "" Then FolderName = Path.GetDirectoryName(txtFilePath.Text)
 
         ' With no folder part, the whole text becomes the starting folder.
         If FolderName = "" Then
