@@ -62,6 +62,10 @@ Public Class SummaryFileTests
         Assert.Equal({"100030002", "Census Tract 2", "0000009"}, Csv(6).Take(3))
         Assert.Equal(Items("de00001.uf1", 6), Csv(5).Skip(13))
         Assert.Equal("3075", Csv(5)(4))
+
+        ' Geo records are Latin-1: an accented area name is read as written, with the counts after it.
+        Dim Subdivision() As String = Fields(Extract(Walk(Sample, 1, "060", {"P1"}), True)(0), ","c)(4)
+        Assert.Equal({"1000190592", "Cañon CCD", "0000011", "4321", "1700"}, Subdivision.Take(3).Concat(Subdivision.Skip(4).Take(2)))
     End Sub
 
     <Fact>

@@ -179,7 +179,6 @@ Public Class frmCTPP
 
         Else
             With OD_Worker(k)
-                If .Num = 0 Then Stop
                 .Num += worker_num
             End With
         End If

@@ -76,6 +76,8 @@ Public Class frmStart
             TitlePath = "e:\データ\USCensus\データタイトル"
             Title1File = TitlePath & "\2000_sf1-4_data_title.csv"
             StaFile = TitlePath & "\states.csv"
+            SF2TitlePath = TitlePath & "\sf2_subgroup.csv"
+            SF4TitlePath = TitlePath & "\sf4_subgroup.csv"
         End If
 
         '2000年センサスSF用

@@ -706,7 +706,7 @@ Public Class frmUSCensus
 
         ' The geo file name is the state abbreviation, "geo" and the suffix, e.g. "cageo.uf1".
         Input_File_Name = FolderBoxInput.FolderPath & "\" & LCase(Mid(cboStates.Text, 1, 2)) & "geo.uf" & sfx
-        MyStreamReader = New System.IO.StreamReader(Input_File_Name, System.Text.Encoding.GetEncoding("Shift-JIS"))
+        MyStreamReader = New System.IO.StreamReader(Input_File_Name, System.Text.Encoding.GetEncoding("ISO-8859-1"))
         InfoGeoHeader = New System.IO.FileInfo(Input_File_Name)
         '+++++++++++++++++++++++++++++++++++++++++++++
         ProgressLabel.SetInitialData("GeoHeaderファイル読み込み中", InfoGeoHeader.Length)
@@ -909,6 +909,8 @@ Public Class frmUSCensus
         Dim Message As String = ""
         Dim i As Integer
 
+        ' Clearing the list on Next fires this with no item selected.
+        If chklTable.SelectedIndex = -1 Then Exit Sub
         Table_Pos = CInt(Enable_Table.Item(chklTable.SelectedIndex))
         With Table_Data(Table_Pos)
             Message = .Code & ":" & .Name & vbCrLf

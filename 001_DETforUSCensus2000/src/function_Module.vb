@@ -71,6 +71,7 @@ Module function_Module
                 End If
             End If
         End With
+        myGraphics.Dispose()
     End Sub
 
     ''' <summary>
