@@ -111,7 +111,7 @@ Public Class FileOpenBox
 
     'マウスを乗せるとToolTipが表示される
     Private Sub txtFilePath_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtFilePath.MouseMove
-        ToolTip1.SetToolTip(txtFilePath, Path.GetFileName(txtFilePath.Text))
+        If txtFilePath.Text.IndexOfAny(Path.GetInvalidPathChars) = -1 Then ToolTip1.SetToolTip(txtFilePath, Path.GetFileName(txtFilePath.Text))
     End Sub
 
     'TextBoxの文字列が変わった場合のｲﾍﾞﾝﾄ
@@ -119,6 +119,10 @@ Public Class FileOpenBox
 
         Dim FileNameOnly As String
         Dim FolderName
+
+        ' Text with a character that no path may hold, such as a quote or a pipe, would make the
+        ' path calls below throw, so nothing is passed on until the user mends it.
+        If txtFilePath.Text.IndexOfAny(Path.GetInvalidPathChars) <> -1 Then Exit Sub
 
         'txtFilePathからﾌｧｲﾙ名だけを取得し、
         'OpenFileDialogのFileNameプロパティへセット
@@ -131,16 +135,16 @@ Public Class FileOpenBox
         'OpenFileDialogのInitialDirectoryプロパティへセット
         If txtFilePath.Text <> "" Then FolderName = Path.GetDirectoryName(txtFilePath.Text)
 
-        ' With no folder part (a bare name or empty text), the whole text becomes the starting
-        ' folder.
-        If FolderName = "" Then
+        ' A root or empty text has no parent folder, so the whole text becomes the starting folder;
+        ' a bare name leaves the folder part empty.
+        If FolderName Is Nothing Then
             OpenFileDialog.InitialDirectory = txtFilePath.Text
         Else
             OpenFileDialog.InitialDirectory = FolderName
         End If
 
-        ' This fires on every edit, including each keystroke and the FileName setter, with the raw
-        ' text.
+        ' This fires on every edit that leaves a usable path, including each keystroke and the
+        ' FileName setter, with the raw text.
         RaiseEvent FilePathChanged(txtFilePath.Text)
 
     End Sub

@@ -97,7 +97,7 @@ Public Class FileSaveBox
 
     'マウスを乗せるとToolTipが表示される
     Private Sub txtFilePath_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtFilePath.MouseMove
-        ToolTip1.SetToolTip(txtFilePath, Path.GetFileName(txtFilePath.Text))
+        If txtFilePath.Text.IndexOfAny(Path.GetInvalidPathChars) = -1 Then ToolTip1.SetToolTip(txtFilePath, Path.GetFileName(txtFilePath.Text))
     End Sub
 
     'TextBoxの文字列が変わった場合のｲﾍﾞﾝﾄ
@@ -105,6 +105,10 @@ Public Class FileSaveBox
 
         Dim FileNameOnly As String
         Dim FolderName
+
+        ' Text with a character that no path may hold, such as a quote or a pipe, would make the
+        ' path calls below throw, so nothing is passed on until the user mends it.
+        If txtFilePath.Text.IndexOfAny(Path.GetInvalidPathChars) <> -1 Then Exit Sub
 
         'txtFilePathからﾌｧｲﾙ名だけを取得し、
         'SaveFileDialogのFileNameプロパティへセット
@@ -117,14 +121,15 @@ Public Class FileSaveBox
         'SaveFileDialogのInitialDirectoryプロパティへセット
         If txtFilePath.Text <> "" Then FolderName = Path.GetDirectoryName(txtFilePath.Text)
 
-        ' With no folder part, the whole text becomes the starting folder.
-        If FolderName = "" Then
+        ' A root or empty text has no parent folder, so the whole text becomes the starting folder.
+        If FolderName Is Nothing Then
             SaveFileDialog.InitialDirectory = txtFilePath.Text
         Else
             SaveFileDialog.InitialDirectory = FolderName
         End If
 
-        ' This fires on every edit, including each keystroke and the FileName setter.
+        ' This fires on every edit that leaves a usable path, including each keystroke and the
+        ' FileName setter.
         RaiseEvent FilePathChanged(txtFilePath.Text)
 
     End Sub
