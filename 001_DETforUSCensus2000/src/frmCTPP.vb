@@ -185,7 +185,7 @@ Public Class frmCTPP
 
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCTPP_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' An empty settings folder falls back to the program's directory for the save and load
         ' dialogs.
         If My.Settings.CTPPSetteiFolder = "" Then

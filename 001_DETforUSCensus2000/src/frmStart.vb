@@ -10,25 +10,25 @@ Public Class frmStart
     '合衆国センサス・サマリー・ファイル（SF）データの抽出ボタン
     Private Sub btnSummary_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSummary.Click
         '合衆国センサスデータ抽出フォームを開く
-        Dim Form5 As New frmUSCensus
+        Dim USCensus_Form As New frmUSCensus
 
-        Form5.ShowDialog(Me)
+        USCensus_Form.ShowDialog(Me)
     End Sub
 
     'サマリーファイル用  項目、カテゴリ、地域検索ボタン
     Private Sub btnSummarySearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSummarySearch.Click
         'サマリーデータ用項目、カテゴリ、地域等検索フォームを開く
-        Dim Form7Data_Change As New frmDataSearch
+        Dim DataSearch_Form As New frmDataSearch
 
-        Form7Data_Change.ShowDialog()
+        DataSearch_Form.ShowDialog()
     End Sub
 
     '合衆国CTPPファイルの内容を見る
     Private Sub btnCTPP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCTPP.Click
         'ＣＴＰＰデータ用項目検索フォームを開く
-        Dim Form11CTPP_Item As New frmCTPP
+        Dim CTPP_Form As New frmCTPP
 
-        Form11CTPP_Item.ShowDialog()
+        CTPP_Form.ShowDialog()
     End Sub
 
     '作者のＨＰへジャンプする

@@ -98,7 +98,7 @@ Public Class FileOpenBox
     End Property
 
     'コントロール全体の大きさを変更した時のｲﾍﾞﾝﾄ
-    Private Sub NamesControl_Resize(ByVal sender As Object _
+    Private Sub FileOpenBox_Resize(ByVal sender As Object _
                         , ByVal e As System.EventArgs) _
                         Handles MyBase.Resize
 

@@ -87,7 +87,7 @@ Public Class FileSaveBox
     End Property
 
     'コントロール全体の大きさを変更した時のｲﾍﾞﾝﾄ
-    Private Sub UserControl1_Resize(ByVal sender As Object _
+    Private Sub FileSaveBox_Resize(ByVal sender As Object _
                         , ByVal e As System.EventArgs) Handles MyBase.Resize
         ' At the default width 288 the text box gets 240 and the button moves to 245, leaving a
         ' 5-pixel gap.
