@@ -119,7 +119,7 @@ Public Class frmUSCensus
 
     Private Sub Data_File_Check()
         Dim Data_Files As ArrayList = New ArrayList
-        Dim Szu_Fn As String
+        Dim Data_File As String
         Dim FileValid(100) As Boolean
         Dim i As Integer
         Dim State_abb As String
@@ -132,16 +132,16 @@ Public Class frmUSCensus
         State_abb = Mid(cboStates.Text, 1, 2)
         SubGroup = Mid(cboSubGroup.Text, 1, 3)
 
-        For Each Szu_Fn In Data_Files
+        For Each Data_File In Data_Files
             ' Data file names are read by position: characters 1-2 are the state, 3-5 are "geo" or
             ' the subgroup, and 6-7 are the file number.
-            If Mid(Szu_Fn, 3, 3) <> "geo" Then  'geo fileは除外
-                If State_abb = UCase(Mid(Szu_Fn, 1, 2)) Then
+            If Mid(Data_File, 3, 3) <> "geo" Then  'geo fileは除外
+                If State_abb = UCase(Mid(Data_File, 1, 2)) Then
                     ' SF1 and SF3 file names carry no subgroup, so the subgroup test applies only
                     ' to SF2 and SF4.
-                    If sfx = 1 Or sfx = 3 Or SubGroup = Mid(Szu_Fn, 3, 3) Then
+                    If sfx = 1 Or sfx = 3 Or SubGroup = Mid(Data_File, 3, 3) Then
                         ' FileValid covers 0-100, which holds any two-digit file number.
-                        FileValid(Val(Mid(Szu_Fn, 6, 2))) = True '該当する州に存在するFile名の有効リストを作成
+                        FileValid(Val(Mid(Data_File, 6, 2))) = True '該当する州に存在するFile名の有効リストを作成
                     End If
                 End If
             End If
@@ -381,8 +381,8 @@ Public Class frmUSCensus
     '+++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
     Private Function MainOperation(ByRef Table_Get_List As ArrayList) As String
         Dim Out_File_Name As String
-        'Data_File_Name,Output_File_Nameは、CSVのFile形成用だけの為、
-        Dim Data_File_Name As String
+        'OutLine,Output_File_Nameは、CSVのFile形成用だけの為、
+        Dim OutLine As String
         Dim Input_File_Name As String
         Dim MyStreamWriter
         Dim Seperator As String
@@ -452,17 +452,17 @@ Public Class frmUSCensus
 
             ' AscPos - 1 separators make AscPos empty fields, one for each of the 13 Column_Item
             ' columns. Table headings therefore start right above the first data item.
-            Data_File_Name = Strings.StrDup(AscPos - 1, Seperator)
+            OutLine = Strings.StrDup(AscPos - 1, Seperator)
             Dim OutLine4 As String '表の項目名称(上段)
-            OutLine4 = Data_File_Name
+            OutLine4 = OutLine
             Dim OutLine5 As String
-            OutLine5 = Data_File_Name
+            OutLine5 = OutLine
 
             For Each Table_Pos In Table_Get_List
                 With Table_Data(Table_Pos)
                     ' Item_num - 1 trailing separators pad each table title across its own item
                     ' columns, so the next title lines up with that table's first item.
-                    Data_File_Name = Data_File_Name & Seperator & .Code & ":" & .Name & Strings.StrDup(.Item_num - 1, Seperator)
+                    OutLine = OutLine & Seperator & .Code & ":" & .Name & Strings.StrDup(.Item_num - 1, Seperator)
                     OutLine4 = OutLine4 & Seperator & .Universe & Strings.StrDup(.Item_num - 1, Seperator)
                     For j = 0 To .Item_num - 1
                         OutFileHead = OutFileHead & Seperator & Item_Data(j + .Item_Name_Start_Pos).Name
@@ -470,7 +470,7 @@ Public Class frmUSCensus
                     Next
                 End With
             Next
-            MyStreamWriter.WriteLine(Data_File_Name)
+            MyStreamWriter.WriteLine(OutLine)
             MyStreamWriter.WriteLine(OutLine4)
             MyStreamWriter.WriteLine(OutLine5)
             ' The CSV gets four header lines: table title, universe, item codes, then column
@@ -495,11 +495,11 @@ Public Class frmUSCensus
                     Dim Area As String = ""
                     Get_Code_Area(Code, Area, GeoHeader(GeoHeader_Pos))
                     With GeoHeader(GeoHeader_Pos)
-                        Data_File_Name = Code & Seperator & Area & Seperator & .Logical_Record_Number & Seperator _
+                        OutLine = Code & Seperator & Area & Seperator & .Logical_Record_Number & Seperator _
                         & .Pop_Density & Seperator & .Population_Count & Seperator
-                        Data_File_Name = Data_File_Name & .Housing_Unit_Count & Seperator & .Area & Seperator & .Area_Land & Seperator _
+                        OutLine = OutLine & .Housing_Unit_Count & Seperator & .Area & Seperator & .Area_Land & Seperator _
                         & .Area_Water & Seperator & .Metropolitan_Statistical_Area & Seperator
-                        Data_File_Name = Data_File_Name & .Consolidated_Metropolitan_Statistical_Area & Seperator _
+                        OutLine = OutLine & .Consolidated_Metropolitan_Statistical_Area & Seperator _
                         & .Metropolitan_Area_Central_City_Indicator & Seperator _
                         & .Primary_Metropolitan_Statistical_Area
 
@@ -508,11 +508,11 @@ Public Class frmUSCensus
                                 For i = 0 To .Item_num - 1
                                     ' Each line has 5 leading fields before the data items.
                                     ' File_Start_Pos is the table's offset within those items.
-                                    Data_File_Name = Data_File_Name & Seperator & LineData(5 + i + .File_Start_Pos)
+                                    OutLine = OutLine & Seperator & LineData(5 + i + .File_Start_Pos)
                                 Next
                             End With
                         Next
-                        MyStreamWriter.WriteLine(Data_File_Name)
+                        MyStreamWriter.WriteLine(OutLine)
                     End With
                 End If
 
@@ -787,15 +787,15 @@ Public Class frmUSCensus
 
     Private Sub State_List_Set()
         Dim Data_Files As ArrayList = New ArrayList
-        Dim Szu_Fn As String
+        Dim Data_File As String
         Dim i, StatePos As Integer
         Dim StatesValid(56) As Boolean
 
         GetAllFiles(FolderBoxInput.FolderPath, "*.uf" & CStr(sfx), Data_Files, False, False)
-        For Each Szu_Fn In Data_Files
+        For Each Data_File In Data_Files
             ' Only states that have a geo file are listed, in States_Code order.
-            If Mid(Szu_Fn, 3, 3) = "geo" Then
-                StatePos = State_Pos_Get(Mid(Szu_Fn, 1, 2))
+            If Mid(Data_File, 3, 3) = "geo" Then
+                StatePos = State_Pos_Get(Mid(Data_File, 1, 2))
                 StatesValid(StatePos) = True
             End If
         Next
@@ -812,13 +812,13 @@ Public Class frmUSCensus
 
     Private Sub SubGroup_List_Set()
         Dim Data_Files As ArrayList = New ArrayList
-        Dim Szu_Fn As String
+        Dim Data_File As String
         Dim i, Sno As Integer
         Dim SubGroupValid(700) As Boolean
 
         GetAllFiles(FolderBoxInput.FolderPath, "*.uf" & CStr(sfx), Data_Files, False, False)
-        For Each Szu_Fn In Data_Files
-            Sno = Val(Mid(Szu_Fn, 3, 3))
+        For Each Data_File In Data_Files
+            Sno = Val(Mid(Data_File, 3, 3))
             ' Characters 3-5 give the subgroup number. "geo" gives Val 0, so geo files are
             ' excluded by the lower bound.
             If Sno > 0 And Sno < 700 Then
@@ -851,10 +851,10 @@ Public Class frmUSCensus
     Private Sub Folder_File_List_Show()
         Dim Data_Files As ArrayList = New ArrayList
         GetAllFiles(FolderBoxInput.FolderPath, "*.uf?", Data_Files, False, False)
-        Dim Szu_Fn As String
+        Dim Data_File As String
         Dim ListStr As String = ""
-        For Each Szu_Fn In Data_Files
-            ListStr = ListStr & Szu_Fn & vbCrLf
+        For Each Data_File In Data_Files
+            ListStr = ListStr & Data_File & vbCrLf
         Next
         txtFoldeFile.Text = ListStr
     End Sub
@@ -873,16 +873,16 @@ Public Class frmUSCensus
 
     Private Function Folder_File_SF_Check() As Boolean
         Dim Data_Files As ArrayList = New ArrayList
-        Dim Szu_Fn As String
+        Dim Data_File As String
         Dim HavingData As Boolean = False
         Dim HavingGeo As Boolean = False
 
         GetAllFiles(FolderBoxInput.FolderPath, "*.uf?", Data_Files, False, False)
         sfx_Get()
-        For Each Szu_Fn In Data_Files
+        For Each Data_File In Data_Files
             ' The last character of the name is the summary file number.
-            If Val(Strings.Right(Szu_Fn, 1)) = sfx Then
-                If Mid(Szu_Fn, 3, 3) = "geo" Then
+            If Val(Strings.Right(Data_File, 1)) = sfx Then
+                If Mid(Data_File, 3, 3) = "geo" Then
                     HavingGeo = True
                 Else
                     HavingData = True
