@@ -1,6 +1,6 @@
 Public Class frmCTPP
     Private OD_Worker() As d_info
-    Private OD_WOrker_Count As Integer
+    Private OD_Worker_Count As Integer
     Private O_Place As New ArrayList
     Private D_Place As New ArrayList
     ''' <summary>
@@ -36,7 +36,7 @@ Public Class frmCTPP
         Dim objApp As Object
         objApp = CreateObject("Excel.Application")
 
-        ProgressLabel.SetInitialData("Excel出力中", OD_WOrker_Count)
+        ProgressLabel.SetInitialData("Excel出力中", OD_Worker_Count)
 
 
         Dim objBooks As Object
@@ -55,15 +55,15 @@ Public Class frmCTPP
         objCells = objSheet.Cells
 
         'シートのセルのデータ型定義
-        objRange = objSheet.Range("1:" & 4)
+        objRange = objSheet.Range("1:4")
         ' Text format keeps codes such as "06" from losing their leading zeros when written into
         ' these rows and columns.
         objRange.NumberFormat = "@"
         MRComObject(objRange)
-        objRange = objSheet.Range("A:" & "C")
+        objRange = objSheet.Range("A:C")
         objRange.NumberFormat = "@"
         MRComObject(objRange)
-        objRange = objSheet.Range("J:" & "M")
+        objRange = objSheet.Range("J:M")
         objRange.NumberFormat = "@"
         MRComObject(objRange)
 
@@ -80,7 +80,7 @@ Public Class frmCTPP
 
         tract_Code_Vertion = 1
 
-        For i = 0 To OD_WOrker_Count - 1
+        For i = 0 To OD_Worker_Count - 1
             ' A trailing "00" is dropped, for example "12345600" is written as "123456"; any other
             ' code is written unchanged.
             If Microsoft.VisualBasic.Right(OD_Worker(i).Ctract_Code, 2) = "00" Then
@@ -94,7 +94,7 @@ Public Class frmCTPP
 
 
             ' Row 1 holds the header, so entry i=0 goes to row 2.
-            objRange = objSheet.Range("A" & tract_Code_Vertion + 1 & ":" & "C" & tract_Code_Vertion + 1)
+            objRange = objSheet.Range("A" & tract_Code_Vertion + 1 & ":C" & tract_Code_Vertion + 1)
             objRange.value = O_List
             MRComObject(objRange)
 
@@ -143,7 +143,7 @@ Public Class frmCTPP
 
         ' This is a linear search over every code kept so far, so each new line costs time in
         ' proportion to the distinct home codes.
-        For i = 0 To OD_WOrker_Count - 1
+        For i = 0 To OD_Worker_Count - 1
             If OD_Worker(i).Ctract_Code = c_tract Then
                 k = i
                 Find_F = True
@@ -152,7 +152,7 @@ Public Class frmCTPP
         Next i
 
         If Find_F = False Then
-            k = OD_WOrker_Count
+            k = OD_Worker_Count
 
             ' The array grows by 1000 slots at a time. ReDim Preserve keeps the existing entries,
             ' and the initial ReDim 1000 gives 1001 slots.
@@ -175,7 +175,7 @@ Public Class frmCTPP
 
             End With
 
-            OD_WOrker_Count += 1
+            OD_Worker_Count += 1
 
         Else
             With OD_Worker(k)
@@ -308,7 +308,7 @@ Public Class frmCTPP
         ' This first read skips the header line before the loop starts.
         String_R = o_s.Readline
 
-        OD_WOrker_Count = 0
+        OD_Worker_Count = 0
         ProgressLabel.SetInitialData("ファイル読み込み中", f_i.Length)
 
         ReDim OD_Worker(1000)

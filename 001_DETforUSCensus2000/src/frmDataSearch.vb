@@ -146,7 +146,7 @@ Public Class frmDataSearch
         Dim dlg As New frmDownloadSF
 
         If lstData.SelectedItems.Count = 0 Then     '選択されていない場合
-            MsgBox("データを選択してください。", 48)
+            MsgBox("データを選択してください。", MsgBoxStyle.Exclamation)
             Exit Sub
         End If
         true_num = Enable_Table(lstData.SelectedIndices(0))     '本当の番号を得る

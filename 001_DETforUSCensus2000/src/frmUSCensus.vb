@@ -111,7 +111,7 @@ Public Class frmUSCensus
         For i = 0 To States_Code.GetLength(0) - 1
             ' The match ignores case. The function returns -1 when no abbreviation matches.
             If UCase(States_Code(i).abb) = UCase(State_abb) Then
-                Return CType(i, Int16)
+                Return i
             End If
         Next
         Return -1
@@ -355,7 +355,7 @@ Public Class frmUSCensus
                 Code = GH.State_FIPS & GH.County & GH.Census_Tract
                 ' A tract code ending in "00" drops those two digits, e.g. "06037123400" becomes
                 ' "060371234".
-                If Strings.Right(Code, 2) = "00" Then Code = Strings.Left(Code, [Len](Code) - 2)
+                If Strings.Right(Code, 2) = "00" Then Code = Strings.Left(Code, Len(Code) - 2)
                 Area = GH.Area_Name
             Case "150"
                 ' For level 150, Area stays at the empty string the caller passed in.
@@ -483,7 +483,7 @@ Public Class frmUSCensus
                 ONE_LINE = MyStreamReader.Readline
                 ' The count uses string length plus 2 for the line break, so progress is measured
                 ' in characters, not exact bytes.
-                TotalBytes = TotalBytes + [Len](ONE_LINE) + 2
+                TotalBytes = TotalBytes + Len(ONE_LINE) + 2
                 LineData = Split(ONE_LINE, ",", -1)
                 ' The fifth comma field is the logical record number. Lines whose record is not in
                 ' the chosen summary level map to -1 and are skipped.
@@ -606,7 +606,7 @@ Public Class frmUSCensus
             Dim ExcelSheetRow As Integer = ExcelStartRowPos
             Do
                 ONE_LINE = MyStreamReader.Readline
-                out_Count = out_Count + [Len](ONE_LINE) + 2
+                out_Count = out_Count + Len(ONE_LINE) + 2
 
                 LineData = Split(ONE_LINE, ",", -1)
                 GeoHeader_Pos = GeoHeader_Got(Val(LineData(4)))
@@ -716,7 +716,7 @@ Public Class frmUSCensus
         Do
             GH = New GeoHeaderData_Info
             LineStr = MyStreamReader.ReadLine
-            ReadBytes = ReadBytes + [Len](LineStr) + 2
+            ReadBytes = ReadBytes + Len(LineStr) + 2
             If Mid(LineStr, 12, 2) = "00" Then 'UsGeoHeader FileのHeader以外
                 ' Field positions are 1-based Mid offsets into fixed-width geo records. Changing
                 ' any of them needs a matching record layout.
@@ -777,10 +777,10 @@ Public Class frmUSCensus
         ProgressLabel.Visible = False
     End Sub
 
-    Private Function States_Get_Check() As Object
+    Private Function States_Get_Check() As Boolean
         If cboStates.SelectedIndex = -1 Then
             MsgBox("取得する州が選択してありません。", MsgBoxStyle.Exclamation)
-            Return (False)
+            Return False
         End If
         Return True
     End Function
@@ -895,7 +895,7 @@ Public Class frmUSCensus
         End If
         If HavingGeo = False Then
             MsgBox("Summary File" & sfx & "のGeo Headerファイルが見つかりません。", MsgBoxStyle.Exclamation)
-            Return (False)
+            Return False
         End If
         Return True
     End Function
