@@ -49,11 +49,11 @@ Module function_Module
         Dim myFont As System.Drawing.Font = cbx.Font
 
         With cbx
-            Dim itemWidth, mw As Integer
+            Dim i, mw As Integer
             mw = .Width
 
-            For itemWidth = 0 To .Items.Count - 1
-                Dim sz As System.Drawing.SizeF = myGraphics.MeasureString(CType(.Items(itemWidth), String), myFont)
+            For i = 0 To .Items.Count - 1
+                Dim sz As System.Drawing.SizeF = myGraphics.MeasureString(CType(.Items(i), String), myFont)
 
                 'いちばん大きい幅を求める
                 If sz.Width > mw Then mw = CInt(sz.Width)
